@@ -1,0 +1,4 @@
+Namespace POSMySQL.POSControl
+    Public Class FormatClass
+    End Class
+End Namespace
