@@ -112,7 +112,8 @@ Partial Class LinkOtherSystem_LinkBlt
                 End If
 
             Catch ex As Exception
-
+                ErrorMessage.InnerHtml = ex.Message
+                cmdUpdate.Enabled = False
             End Try
         End If
     End Sub
@@ -132,6 +133,7 @@ Partial Class LinkOtherSystem_LinkBlt
         End If
 
         strLangID = "lang" + Session("LangID").ToString()
+        strLangColumnName = strLangID
 
         dtLangData = GetLanguageDataTable(rootPath, fileName, ItemCode, 1)
     End Sub

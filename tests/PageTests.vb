@@ -67,6 +67,13 @@ Public Class PageTests
     End Function
 
     <Fact>
+    Public Async Function EditPageShowsErrorWhenPayTypeCannotBeRead() As Task
+        Dim html As String = Await OpenEdit("?PayTypeID=99999999999")
+        Assert.Matches("<div id=""ErrorMessage"">[^<]+</div>", html)
+        Assert.Contains("disabled", Tag(html, "cmdUpdate"))
+    End Function
+
+    <Fact>
     Public Async Function SaveStoresConditionAndReturnsToSettingPage() As Task
         Dim response = Await Post(Await OpenEdit("?PayTypeID=1"), "1", "cmdUpdate", "txtStartCharacter", "  NEW ", "txtValidLength_Start", "-5",
                                   "txtValidLength_End", "20", "NumericOnly", "optIsNumeric", "IsManualPayment", "optIsManualPayment")
