@@ -29,7 +29,7 @@ Partial Class LinkOtherSystem_LinkBlt
         If (User.Identity.IsAuthenticated <= False And Session("LinkToBuzzeBeeSetting")) Or ConfigurationManager.AppSettings("ForTestData") = "1" Then
             Try
                 objCnn = dbUtil.EstablishConnection()
-                SetLangaugeDataTable()
+                SetLanguageDataTable()
                 If Not Page.IsPostBack Then
                     SetTextInLabel()
                     Dim dt As DataTable
@@ -122,7 +122,7 @@ Partial Class LinkOtherSystem_LinkBlt
         objCnn.Close()
     End Sub
 
-    Private Sub SetLangaugeDataTable()
+    Private Sub SetLanguageDataTable()
         Dim strLangID As String
         Dim rootPath As String = Request.PhysicalApplicationPath
         Dim fileName As String = "Language09.xml"
